@@ -25,10 +25,10 @@ Friend Class m2plot
                     plot.Items.Add("1" & " " & archi)
                 End If
             Next i
-            ' Removes one selected item per pass and rescans from 0, because RemoveAt shifts the
-            ' later indices.
+            ' Removes one selected item per pass and rescans from the end, so that RemoveAt leaves the
+            ' indices of the other selected items as they were.
             Do While lista.SelectedItems.Count > 0
-                For i = 0 To lista.Items.Count - 1
+                For i = lista.Items.Count - 1 To 0 Step -1
                     If lista.GetSelected(i) = True Then
                         lista.Items.RemoveAt(i)
                         Exit For
@@ -152,7 +152,7 @@ L0:
             res = MsgBox(LeeRes("114") & vbLf & LeeRes("115"), 4, LeeRes("013"))
             If res = MsgBoxResult.No Then Exit Sub
             Do While lista.SelectedItems.Count > 0
-                For i = 0 To lista.Items.Count - 1
+                For i = lista.Items.Count - 1 To 0 Step -1
                     If lista.GetSelected(i) = True Then
                         archi = comas(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lista, i), 2, vbTab)
                         archiplt = Mid(archi, 1, Len(archi) - 4) & ".plt"
@@ -331,7 +331,7 @@ L0:
 
         archiwmf = Mid(archi, 1, Len(archi) - 4) & ".wmf"
         If Dir(archiwmf) <> "" Then
-            previa.Image = Image.FromFile(archiwmf)
+            previa.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(archiwmf)))
         End If
 
         archiplt = Mid(archi, 1, Len(archi) - 4) & ".plt"
@@ -416,7 +416,7 @@ L0:
                 End If
             Next i
             Do While plot.SelectedItems.Count > 0
-                For i = 0 To plot.Items.Count - 1
+                For i = plot.Items.Count - 1 To 0 Step -1
                     If plot.GetSelected(i) = True Then
                         plot.Items.RemoveAt(i)
                         Exit For
