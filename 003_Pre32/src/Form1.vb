@@ -15,8 +15,14 @@ Public Class Form1
         If Cambio Then
             Dim Res As System.Windows.Forms.DialogResult = MessageBox.Show(LeeRes("022"), "PRE", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
             If Res = Windows.Forms.DialogResult.Yes Then
-                MessageBox.Show(LeeRes("206"), "PRE")
-                e.Cancel = False
+                Guarda()
+                ' Guarda leaves auditOK at "0" when the user kept the bad rows and nothing was saved.
+                If auditOK.Text = "0" Then
+                    e.Cancel = True
+                Else
+                    MessageBox.Show(LeeRes("206"), "PRE")
+                    e.Cancel = False
+                End If
             ElseIf Res = Windows.Forms.DialogResult.No Then
                 e.Cancel = False
             ElseIf Res = Windows.Forms.DialogResult.Cancel Then
@@ -110,17 +116,17 @@ Public Class Form1
             ' the grid. Example: ("A1" "B2" ) gives {"", "A1", "B2", ")"}, with UBound 3, so rows
             ' 1 and 2 are loaded.
             If i < UBound(ar) Then
-                d = ar(i) & Chr(9)
+                d = ar(i)
             Else
 
-                d = "DEL" & Chr(9)
+                d = "DEL"
             End If
             elem(0) = d
             If i < UBound(nm) Then
-                d = nm(i) & Chr(9)
+                d = nm(i)
             Else
 
-                d = "Nn" & Chr(9)
+                d = "Nn"
             End If
             elem(1) = d
             If i < UBound(un) Then
@@ -133,10 +139,10 @@ Public Class Form1
                    uni <> "M3" Then
                     uni = "Nn"
                 End If
-                d = uni & Chr(9)
+                d = uni
             Else
 
-                d = "Nn" & Chr(9)
+                d = "Nn"
             End If
             elem(2) = d
             If i < UBound(cf) Then
@@ -266,6 +272,10 @@ Continuar:
     ''' </summary>
     Private Sub Grilla_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grilla.CellEndEdit
         Grilla.Rows(e.RowIndex).ErrorText = String.Empty
+        ' Mono's DataGridView keeps the price text that it read before CellValidating rewrote it.
+        If Grilla.Columns(e.ColumnIndex).Name = "Precio" And Grilla.Item(e.ColumnIndex, e.RowIndex).Value <> "" Then
+            Grilla.Item(e.ColumnIndex, e.RowIndex).Value = P2P(Grilla.Item(e.ColumnIndex, e.RowIndex).Value)
+        End If
         If Grilla.Item(e.ColumnIndex, e.RowIndex).Value <> vCambio Then
             Cambio = True
             GuardarComoToolStripMenuItem.Enabled = True
@@ -526,7 +536,7 @@ sal:
         momento.Visible = False
     End Sub
 
-    Private Sub GuardarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarToolStripMenuItem1.Click
+    Private Sub GuardarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarToolStripMenuItem1.Click, HolaToolStripMenuItem1.Click
         Guarda()
     End Sub
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -536,7 +546,7 @@ sal:
     End Sub
     Private Sub Grilla_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grilla.CellClick
 
-        If e.ColumnIndex > 0 And e.RowIndex > 0 Then
+        If e.ColumnIndex >= 0 And e.RowIndex >= 0 Then
             vCambio = Grilla.Item(e.ColumnIndex, e.RowIndex).Value
         End If
     End Sub
@@ -558,13 +568,13 @@ sal:
     Private Sub GuardarComoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarComoToolStripMenuItem.Click
         GuardarComo()
     End Sub
-    Private Sub GuardarComoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarComoToolStripMenuItem1.Click
+    Private Sub GuardarComoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarComoToolStripMenuItem1.Click, HolaToolStripMenuItem2.Click
         GuardarComo()
     End Sub
     Private Sub AbrirToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirToolStripMenuItem.Click
         ABRIR()
     End Sub
-    Private Sub AbrirToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirToolStripMenuItem1.Click
+    Private Sub AbrirToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirToolStripMenuItem1.Click, HolaToolStripMenuItem.Click
         ABRIR()
     End Sub
     Public Sub BorraGrilla()
@@ -583,19 +593,19 @@ sal:
         If archi = "*.pre" Or archi = "" Then
             Exit Sub
         End If
-        Archivo.Text = archi
         If Cambio Then
             rr = MsgBox(LeeRes("022"), vbYesNo, LeeRes("023"))
             If rr = vbYes Then
                 Guarda()
             End If
         End If
+        Archivo.Text = archi
         BorraGrilla()
         Grilla.Visible = False
         CargaDatos(Archivo.Text)
         Grilla.Visible = True
     End Sub
-    Private Sub ImportarExportarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarExportarToolStripMenuItem1.Click
+    Private Sub ImportarExportarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarExportarToolStripMenuItem.Click
         ImpExpForm.Show()
     End Sub
     Private Sub ImportarExportarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarExportarToolStripMenuItem1.Click

@@ -56,11 +56,11 @@ Public Class ImpExpForm
         Else
             If My.Computer.FileSystem.FileExists(txt.Text) Then
 
-                ' exportar runs whatever the answer is, and FileOpen in Output mode truncates an
-                ' existing file.
-                If MsgBox(txt.Text & Form1.LeeRes("124") & Chr(13) & Form1.LeeRes("220"), MsgBoxStyle.YesNoCancel, Form1.LeeRes("023")) = MsgBoxResult.Yes Then
-                    Kill(txt.Text)
+                ' Only a Yes replaces an existing file; No and Cancel leave it as it was.
+                If MsgBox(txt.Text & Form1.LeeRes("124") & Chr(13) & Form1.LeeRes("220"), MsgBoxStyle.YesNoCancel, Form1.LeeRes("023")) <> MsgBoxResult.Yes Then
+                    Exit Sub
                 End If
+                Kill(txt.Text)
             End If
             exportar()
         End If
@@ -163,8 +163,8 @@ Public Class ImpExpForm
         Me.Hide()
         Form1.Activate()
         Form1.Grilla.Focus()
-        If nopaso = 0 Then Exit Sub
-        If MsgBox(Form1.LeeRes("042"), 4, Form1.LeeRes("023")) = MsgBoxResult.No Then Exit Sub
+        If nopaso = 0 Then GoTo fin
+        If MsgBox(Form1.LeeRes("042"), 4, Form1.LeeRes("023")) = MsgBoxResult.No Then GoTo fin
         Dim Retorno As Object = Shell(Environ("windir") & "\notepad.exe " & My.Application.Info.DirectoryPath & "\error.dat", AppWinStyle.NormalFocus)
         ' Jumps past the error handler so that no message box appears after a successful import.
         GoTo fin
