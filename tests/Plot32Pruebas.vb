@@ -9,7 +9,6 @@ Public Class Plot32Pruebas
     Public Sub New()
         Directory.CreateDirectory(carpeta)
         Trabajo("j1") : Trabajo("j2") : Trabajo("j3", plt:=False)
-        f.Show() : Application.DoEvents()
         f.general()
         f.LeePloteos(carpeta)
     End Sub
@@ -41,6 +40,11 @@ Public Class Plot32Pruebas
         End Using
     End Sub
 
+    ' A click on the button, with the form not shown: its Load would read the test runner's command line.
+    Private Sub Pulsa(ByVal boton As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
+    End Sub
+
     Private Function Elementos(ByVal lista As ListBox) As String()
         Return lista.Items.Cast(Of String)().ToArray()
     End Function
@@ -65,19 +69,19 @@ Public Class Plot32Pruebas
     <Fact>
     Public Sub PoneYSacaDeLaColaConSusCopias()
         Using d As New Dialogos()
-            f.add_Renamed.PerformClick()
-            f.rem_Renamed.PerformClick()
+            Pulsa(f.add_Renamed)
+            Pulsa(f.rem_Renamed)
             Assert.Equal({"No hay ninguna impresión existente seleccionada.", "No hay ninguna impresión a imprimir seleccionada."}, d.Textos)
         End Using
         f.lista.SetSelected(0, True) : f.lista.SetSelected(1, True)
-        f.add_Renamed.PerformClick()
+        Pulsa(f.add_Renamed)
         Assert.Empty(f.lista.Items)
         Assert.Equal({"1 Plano j1" & vbTab & vbTab & carpeta & "\j1.bat", "1 Plano j2" & vbTab & vbTab & carpeta & "\j2.bat"}, Elementos(f.plot))
         f.plot.SelectedIndex = 1
         f.copias.SelectedIndex = 2
         Assert.StartsWith("3 Plano j2", f.plot.Items(1))
         f.plot.SetSelected(0, True)
-        f.rem_Renamed.PerformClick()
+        Pulsa(f.rem_Renamed)
         Assert.Empty(f.plot.Items)
         Assert.Equal(2, f.lista.Items.Count)
     End Sub
@@ -87,12 +91,12 @@ Public Class Plot32Pruebas
         Vista("j1")
         f.lista.SelectedIndex = 0
         Using d As New Dialogos(DialogResult.No)
-            f.erase_Renamed.PerformClick()
+            Pulsa(f.erase_Renamed)
             Assert.Equal("¿Desea eliminar la impresión" & vbLf & "Plano j1?", d.Textos.Single())
         End Using
         Assert.True(File.Exists(Path.Combine(carpeta, "j1.plt")))
         Using New Dialogos(DialogResult.Yes)
-            f.erase_Renamed.PerformClick()
+            Pulsa(f.erase_Renamed)
         End Using
         Assert.Equal({"j2.bat", "j2.plt", "j3.bat"}, Directory.GetFiles(carpeta).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
         Assert.Equal(1, f.lista.Items.Count)
@@ -101,11 +105,11 @@ Public Class Plot32Pruebas
     <Fact>
     Public Sub ComenzarEscribePloteoBat()
         f.lista.SetSelected(0, True) : f.lista.SetSelected(1, True)
-        f.add_Renamed.PerformClick()
+        Pulsa(f.add_Renamed)
         f.plot.SelectedIndex = 0
         f.copias.SelectedIndex = 2
         ' Here Shell can't start a .bat: the file is checked as written.
-        Record.Exception(Sub() f.comenzar.PerformClick())
+        Record.Exception(Sub() Pulsa(f.comenzar))
         Assert.Equal({"@call """ & carpeta & "\j1.bat"" 3", "@call """ & carpeta & "\j2.bat"" 1", "cls"},
                      File.ReadAllLines(Path.Combine(My.Application.Info.DirectoryPath, "ploteo.bat")))
     End Sub
