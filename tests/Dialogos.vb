@@ -20,11 +20,18 @@ Friend Class Dialogos
 
     Private Shared Function Campo(ByVal objeto As Object, ByVal nombre As String) As Object
         Dim tipo As Type = objeto.GetType()
-        Do While tipo.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing
+        Dim hallado As FieldInfo = tipo.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Instance)
+        Do While hallado Is Nothing
             tipo = tipo.BaseType
+            hallado = tipo.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Instance)
         Loop
-        Return tipo.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objeto)
+        Return hallado.GetValue(objeto)
     End Function
+
+    ' Raises a control's event as the user's click does, through its protected On… method.
+    Public Shared Sub Lanza(ByVal control As Control, ByVal metodo As String, ByVal args As EventArgs)
+        control.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {args})
+    End Sub
 
     Private Sub reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloj.Tick
         For Each f As Form In Application.OpenForms

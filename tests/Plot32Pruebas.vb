@@ -42,7 +42,7 @@ Public Class Plot32Pruebas
 
     ' A click on the button, with the form not shown: its Load would read the test runner's command line.
     Private Sub Pulsa(ByVal boton As Button)
-        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
+        Dialogos.Lanza(boton, "OnClick", EventArgs.Empty)
     End Sub
 
     Private Function Elementos(ByVal lista As ListBox) As String()

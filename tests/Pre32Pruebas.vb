@@ -66,8 +66,7 @@ Public Class Pre32Pruebas
     End Function
 
     Private Sub Pulsa(ByVal columna As Integer, ByVal fila As Integer)
-        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(
-            f.Grilla, {New DataGridViewCellEventArgs(columna, fila)})
+        Dialogos.Lanza(f.Grilla, "OnCellClick", New DataGridViewCellEventArgs(columna, fila))
     End Sub
 
     <Fact>
