@@ -33,7 +33,7 @@ Public Class Plot32Pruebas
             For Each palabra As UShort In cabecera
                 suma = suma Xor palabra
             Next
-            For Each palabra As UShort In cabecera.Concat({suma, 1US, 9US, &H300US, 19US, 0US, 7US, 0US, 0US,
+            For Each palabra As UShort In cabecera.Concat({suma, 1US, 9US, &H300US, 19US, 0US, 0US, 7US, 0US, 0US,
                                                            7US, 0US, &H41BUS, 90US, 90US, 10US, 10US, 3US, 0US, 0US})
                 w.Write(palabra)
             Next
@@ -63,7 +63,9 @@ Public Class Plot32Pruebas
         Assert.StartsWith("Fecha: ", info(8))
         Assert.StartsWith("Hora: ", info(9))
         Assert.Equal({"Destino: LPT1", " ", carpeta & "\j2.plt"}, info.Skip(10))
-        Assert.NotNull(f.previa.Image)
+        Using b As New Bitmap(100, 100)
+            f.previa.DrawToBitmap(b, New Rectangle(0, 0, 100, 100))
+        End Using
     End Sub
 
     <Fact>
@@ -108,8 +110,7 @@ Public Class Plot32Pruebas
         Pulsa(f.add_Renamed)
         f.plot.SelectedIndex = 0
         f.copias.SelectedIndex = 2
-        ' Here Shell can't start a .bat: the file is checked as written.
-        Record.Exception(Sub() Pulsa(f.comenzar))
+        Pulsa(f.comenzar)
         Assert.Equal({"@call """ & carpeta & "\j1.bat"" 3", "@call """ & carpeta & "\j2.bat"" 1", "cls"},
                      File.ReadAllLines(Path.Combine(My.Application.Info.DirectoryPath, "ploteo.bat")))
     End Sub
