@@ -17,8 +17,8 @@ Public Class EjecutorPruebas
     End Sub
 
     ' Waits for a started program to make the file.
-    Private Function Hecho(ByVal archivo As String) As Boolean
-        For i = 1 To 100
+    Private Function Hecho(ByVal archivo As String, Optional ByVal veces As Integer = 100) As Boolean
+        For i = 1 To veces
             If File.Exists(archivo) Then Exit For
             Threading.Thread.Sleep(50)
         Next
@@ -29,6 +29,23 @@ Public Class EjecutorPruebas
     Public Sub EjecutaLaLineaEnLaCarpeta()
         Assert.True(Ejecutor.principal.EJECUTA(carpeta, "touch lanzado.txt", "No se pudo iniciar"))
         Assert.True(Hecho(Path.Combine(carpeta, "lanzado.txt")))
+        Using New Dialogos()
+            Assert.True(Ejecutor.principal.EJECUTA(carpeta & "/", "touch otro.txt", "No se pudo iniciar"))
+        End Using
+        Assert.True(Hecho(Path.Combine(carpeta, "otro.txt")))
+    End Sub
+
+    ' The program started with a parameter file whose path has a space, so it comes in quotes.
+    <Fact>
+    Public Sub ArrancaConLosParametrosEntreComillas()
+        Dim obra = Directory.CreateDirectory(Path.Combine(carpeta, "obra.2026")).FullName
+        Dim parametros = Path.Combine(carpeta, "mis parametros.txt")
+        File.WriteAllLines(parametros, {obra, "touch lanzado.txt", "x", "No se pudo iniciar"})
+        Using p = Process.Start("mono", Path.Combine(My.Application.Info.DirectoryPath, "Ejecutor.exe") & " """ & parametros & """")
+            Dim lanzado = Hecho(Path.Combine(obra, "lanzado.txt"), 400)
+            If Not p.HasExited Then p.Kill()
+            Assert.True(lanzado)
+        End Using
     End Sub
 
     <Fact>
@@ -41,10 +58,12 @@ Public Class EjecutorPruebas
 
     <Fact>
     Public Sub ReglasDeArchivoYCarpeta()
-        Assert.True(Ejecutor.principal.isFile("/tmp/a/p.txt"))
-        Assert.False(Ejecutor.principal.isFile("/tmp/a/p"))
-        Assert.True(Ejecutor.principal.isDir("/tmp/no/existe"))
-        Assert.False(Ejecutor.principal.isDir("/tmp/obra.txt"))
+        Dim archivo = Path.Combine(carpeta, "p.txt")
+        File.WriteAllText(archivo, "")
+        Assert.True(Ejecutor.principal.isFile(archivo))
+        Assert.False(Ejecutor.principal.isFile(Path.Combine(carpeta, "nada.txt")))
+        Assert.True(Ejecutor.principal.isDir(Directory.CreateDirectory(Path.Combine(carpeta, "obra.2026")).FullName))
+        Assert.False(Ejecutor.principal.isDir(Path.Combine(carpeta, "no")))
     End Sub
 
     <Fact>

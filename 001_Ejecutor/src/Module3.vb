@@ -4,7 +4,7 @@ Module Module3
     Private Declare Function FindExecutable Lib "shell32.dll" Alias "FindExecutableA" (ByVal lpFile As String, ByVal lpDirectory As String, ByVal lpResult As String) As Integer
 
     ''' <summary>
-    ''' Writes a throwaway .HTM file in the program folder so FindExecutable returns the program
+    ''' Writes a throwaway .HTM file in the temporary folder so FindExecutable returns the program
     ''' tied to that extension, then opens URL with it.
     ''' </summary>
     Public Sub Navigator(ByRef hWnd As Integer, ByRef URL As String)
@@ -12,7 +12,7 @@ Module Module3
         Dim stBrowser As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(255)
         Dim lngResult As Integer
         stBrowser.Value = Space(255)
-        Star = My.Application.Info.DirectoryPath & "\M2Slide.HTM"
+        Star = My.Computer.FileSystem.SpecialDirectories.Temp & "\M2Slide.HTM"
 
         Dim fn As Short
         fn = FreeFile()

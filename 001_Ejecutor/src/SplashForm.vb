@@ -13,12 +13,13 @@ Friend Class SplashForm
         Else
             MessageBox.Show("No se encontró el archivo: " & imgPath, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.Exit()
+            Exit Sub
         End If
         Dim Archivo As String, Obra As String, Linea As String, Mensaje As String, Parametro As String
-        ' Command() is the whole argument text and is used unchanged as the parameter file path;
+        ' Command() is the whole argument text; without its quotes it is the parameter file path.
         ' End stops the process at once.
         If Command() = "" Then MsgBox("Error:" & Chr(10) & Chr(10) & "Debe especificar un archivo de parámetros.", MsgBoxStyle.Critical, "ZALVOZA") : End
-        Parametro = Command()
+        Parametro = Replace(Command(), Chr(34), "")
         If Not isFile(Parametro) Then MsgBox("Error:" & Chr(10) & Chr(10) & "Archivo de parámetros inexistente.", MsgBoxStyle.Critical, "ZALVOZA") : End
 
         ' The file must hold four lines in this order: folder, command line, third value, error

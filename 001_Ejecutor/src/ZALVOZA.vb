@@ -11,7 +11,7 @@ Public Const conSwpNoActivate As Short = &H10S
 Public Const conSwpShowWindow As Short = &H40S
 Public Const SWP_NOMOVE As Short = &H2S
 Public Const SWP_NOSIZE As Short = &H1S
-Public Const FLAGS As Boolean = True
+Public Const FLAGS As Short = SWP_NOMOVE Or SWP_NOSIZE
 Public Const AppTitle As String = "ZALVOZA"
 
 Public Declare Function SetWindowPos Lib "user32" _
@@ -50,7 +50,7 @@ ChDrive(Disco)
 ' A failed check only sets False; the folder change still runs.
 If UCase(Mid(CurDir, 1, 1)) <> Disco Then MsgBox("Error:" & Chr(10) & Chr(10) & "No pudo cambiarse al disco " & Disco & ".", MsgBoxStyle.Critical, AppTitle) : EJECUTA = False
 ChDir(Obra)
-If UCase(CurDir) <> UCase(Obra) Then MsgBox("Error:" & Chr(10) & Chr(10) & "No pudo cambiarse a la carpeta de la obra " & Obra & ".", MsgBoxStyle.Critical, AppTitle) : EJECUTA = False
+If UCase(CurDir).TrimEnd("\"c, "/"c) <> UCase(Obra).TrimEnd("\"c, "/"c) Then MsgBox("Error:" & Chr(10) & Chr(10) & "No pudo cambiarse a la carpeta de la obra " & Obra & ".", MsgBoxStyle.Critical, AppTitle) : EJECUTA = False
 
 ' Exit Function keeps a successful launch from falling into Trata.
 If EJECUTA Then
@@ -106,20 +106,19 @@ Private Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" _
 Private Declare Function FindClose Lib "kernel32" (ByVal hFindFile As Integer) As Integer
 
 ''' <summary>
-''' Only tests for an extension, not existence: "C:\a\p.txt" is True even if absent, "C:\a\p" is
-''' False.
+''' True when the file exists.
 ''' </summary>
 Public Function isFile(ByVal strPfad As String) As Boolean
 Dim msg As New System.IO.FileInfo(strPfad)
-If msg.Extension.Length <> 0 Then isFile = True _
+If msg.Exists Then isFile = True _
                              Else isFile = False
 End Function
 ''' <summary>
-''' True for any path without an extension, whether or not it exists.
+''' True when the folder exists, whatever its name.
 ''' </summary>
 Public Function isDir(ByVal strPfad As String) As Boolean
 Dim msg As New System.IO.DirectoryInfo(strPfad)
-If msg.Extension.Length <> 0 Then isDir = False _
+If Not msg.Exists Then isDir = False _
                              Else isDir = True
 End Function
 
