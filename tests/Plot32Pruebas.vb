@@ -79,6 +79,7 @@ Public Class Plot32Pruebas
         Pulsa(f.add_Renamed)
         Assert.Empty(f.lista.Items)
         Assert.Equal({"1 Plano j1" & vbTab & vbTab & carpeta & "\j1.bat", "1 Plano j2" & vbTab & vbTab & carpeta & "\j2.bat"}, Elementos(f.plot))
+        f.plot.SetSelected(0, True) : f.plot.SetSelected(0, False)
         f.plot.SelectedIndex = 1
         f.copias.SelectedIndex = 2
         Assert.StartsWith("3 Plano j2", f.plot.Items(1))
@@ -106,6 +107,9 @@ Public Class Plot32Pruebas
 
     <Fact>
     Public Sub ComenzarEscribePloteoBat()
+        Dim corto = Path.Combine(carpeta, "j2.bat")
+        File.WriteAllLines(corto, File.ReadAllLines(corto).Take(5))
+        f.lista.SetSelected(1, True) : f.lista.SetSelected(1, False)
         f.lista.SetSelected(0, True) : f.lista.SetSelected(1, True)
         Pulsa(f.add_Renamed)
         f.plot.SelectedIndex = 0

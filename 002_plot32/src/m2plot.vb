@@ -172,7 +172,7 @@ L0:
     End Sub
     Private Sub m2plot_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
-        version.Text = "v" & My.Application.Info.Version.Minor & My.Application.Info.Version.Major & My.Application.Info.Version.Revision
+        version.Text = "v" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision
 
         ' The jobs folder is the first comma-separated field of the command line.
         LeePloteos(comas(Command(), 0, ","))
@@ -298,7 +298,7 @@ L0:
 
         ' The batch needs at least eleven lines. Lines four to ten are shown without their first
         ' five characters, and the last four characters of line eleven are shown as the
-        ' destination. Any error ends the routine silently.
+        ' destination. Any error closes the batch and ends the routine silently.
         FileOpen(1, archi, OpenMode.Input)
         pplot = LineInput(1)
         pplot = LineInput(1)
@@ -341,7 +341,7 @@ L0:
 
         Exit Sub
 L0:
-
+        FileClose(1)
     End Sub
     ''' <summary>
     ''' Returns field x of tt, counted from 0, split on the one-character separator XC. x is ByRef
@@ -376,6 +376,7 @@ L0:
     Private Sub lista_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lista.SelectedIndexChanged
         Dim archi As String
 
+        If lista.SelectedIndex = -1 Then Exit Sub
         archi = comas(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lista, lista.SelectedIndex), 2, vbTab)
 
         infolist(archi)
@@ -385,6 +386,7 @@ L0:
         Dim numeplot As Object
         Dim archi As String
 
+        If plot.SelectedIndex = -1 Then Exit Sub
         archi = comas(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(plot, plot.SelectedIndex), 2, vbTab)
         numeplot = Val(Mid(archi, 1))
         infolist(archi)

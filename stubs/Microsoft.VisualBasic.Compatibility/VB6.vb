@@ -4,9 +4,7 @@ Namespace VB6
 
     Public Module Soporte
 
-        ' A VB6 list gave "" for an index outside it.
         Public Function GetItemString(ByVal lista As ListBox, ByVal indice As Integer) As String
-            If indice < 0 Or indice >= lista.Items.Count Then Return ""
             Return lista.GetItemText(lista.Items(indice))
         End Function
 
