@@ -5,9 +5,9 @@ Public Class ImpExpPruebas
     Inherits PruebasPre32
     Private ReadOnly d As Pre32.ImpExpForm = Pre32.My.MyProject.Forms.ImpExpForm
 
-    ' Archivo > Importar / Exportar, then Comenzar.
+    ' Importar / Exportar in the grid's menu, then Comenzar.
     Private Sub Comenzar(ByVal importar As Boolean, ByVal archivo As String, ByVal sep As String, ParamArray respuestas() As Object)
-        f.ImportarExportarToolStripMenuItem1.PerformClick()
+        f.ImportarExportarToolStripMenuItem.PerformClick()
         Application.DoEvents()
         If importar Then d.RB_Importar.Checked = True Else d.RB_Exportar.Checked = True
         d.Separador.SelectedItem = If(sep = vbTab, "Tab", ";")
@@ -39,6 +39,11 @@ Public Class ImpExpPruebas
         Assert.Equal({New String() {"A1", "Hormigón armado", "M3", "125.500"}}, Filas())
         Assert.EndsWith("C3;KG;Caño;7" & vbLf & "D4;M2;;3" & vbLf, Errores.Replace(vbCr, ""))
         Assert.True(f.GuardarToolStripMenuItem1.Enabled)
+        File.WriteAllLines(csv, {"A1;M3;Hormigón armado;125.5;;;;;;;nota"})
+        Comenzar(True, csv, ";", DialogResult.Yes)
+        File.WriteAllLines(csv, {"B2;M2;Revoque grueso;30"})
+        Comenzar(True, csv, ";", DialogResult.Yes)
+        Assert.Equal({Buenas(1)}, Filas())
     End Sub
 
     <Fact>

@@ -129,10 +129,24 @@ Public Class Pre32Pruebas
 
     <Fact>
     Public Sub AbrirOtraConCambiosNoTocaLaQueSeAbre()
-        Dim primera = Abierta("primera.pre", Buenas)
+        Dim mala = Buenas.Concat({New String() {"C3", "Caño", "Nn", "7.250"}}).ToArray()
+        Dim primera = Abierta("primera.pre", mala)
         Dim otra = Lista("otra.pre", {New String() {"Z9", "Pintura", "M2", "4.000"}})
         Dim antes = File.ReadAllText(otra)
         f.Cambio = True
+        ' Nothing is saved: the bad rows are kept, or the folder is gone. The list stays open.
+        Using New Dialogos(otra, DialogResult.Yes, DialogResult.No)
+            f.AbrirToolStripMenuItem1.PerformClick()
+        End Using
+        Assert.Equal(mala, Filas())
+        f.Archivo.Text = Path.Combine(carpeta, "nada", "primera.pre")
+        Using d As New Dialogos(otra, DialogResult.Yes, DialogResult.Yes)
+            f.AbrirToolStripMenuItem1.PerformClick()
+            Assert.Equal(3, d.Textos.Count)
+        End Using
+        Assert.Equal(Buenas, Filas())
+        Assert.True(f.Grilla.Visible)
+        f.Archivo.Text = primera
         Using New Dialogos(otra, DialogResult.Yes)
             f.AbrirToolStripMenuItem1.PerformClick()
         End Using

@@ -542,7 +542,7 @@ sal:
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Info.Top = Me.Height - Info.Height
         Info.Width = Me.Width
-        Info.Left = Me.Left
+        Info.Left = 0
     End Sub
     Private Sub Grilla_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grilla.CellClick
 
@@ -597,6 +597,15 @@ sal:
             rr = MsgBox(LeeRes("022"), vbYesNo, LeeRes("023"))
             If rr = vbYes Then
                 Guarda()
+                ' A failed save, or bad rows that the user kept, leaves the list open with its changes.
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Critical, LeeRes("023"))
+                    Grilla.Visible = True
+                    momento.Visible = False
+                    Barrapro.Visible = False
+                    Exit Sub
+                End If
+                If auditOK.Text = "0" Then Exit Sub
             End If
         End If
         Archivo.Text = archi

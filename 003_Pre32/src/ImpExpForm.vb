@@ -169,6 +169,7 @@ Public Class ImpExpForm
         ' Jumps past the error handler so that no message box appears after a successful import.
         GoTo fin
 hubo_error:
+        FileClose(1, 2)
         If Err.Description <> "" Then
             MsgBox(Err.Description, MsgBoxStyle.Information)
         End If
