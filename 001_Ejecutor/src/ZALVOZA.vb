@@ -118,8 +118,8 @@ End Function
 ''' </summary>
 Public Function isDir(ByVal strPfad As String) As Boolean
 Dim msg As New System.IO.DirectoryInfo(strPfad)
-If Not msg.Exists Then isDir = False _
-                             Else isDir = True
+If msg.Exists Then isDir = True _
+                             Else isDir = False
 End Function
 
 
