@@ -72,12 +72,12 @@ Public Class EjecutorPruebas
         File.WriteAllText(navegador, "#!/bin/sh" & vbLf & "cd " & carpeta & " && echo ""$1"" > url && mv url visitado" & vbLf)
         Process.Start("chmod", "+x " & navegador).WaitForExit()
         Environment.SetEnvironmentVariable("BROWSER", navegador)
-        Ejecutor.Module3.Navigator(0, "http://www.solrator.example")
+        Ejecutor.Navegador.Navigator(0, "http://www.solrator.example")
         Assert.True(Hecho(Path.Combine(carpeta, "visitado")))
         Assert.Equal("http://www.solrator.example", File.ReadAllText(Path.Combine(carpeta, "visitado")).Trim())
         Environment.SetEnvironmentVariable("BROWSER", Nothing)
         Using d As New Dialogos()
-            Ejecutor.Module3.Navigator(0, "http://www.solrator.example")
+            Ejecutor.Navegador.Navigator(0, "http://www.solrator.example")
             Assert.Equal({"No se localizó el navegador de internet."}, d.Textos)
         End Using
     End Sub

@@ -15,7 +15,7 @@ Friend Class SplashForm
             Application.Exit()
             Exit Sub
         End If
-        Dim Archivo As String, Obra As String, Linea As String, Mensaje As String, Parametro As String
+        Dim Carpeta As String, Obra As String, Linea As String, Mensaje As String, Parametro As String
         ' Command() is the whole argument text; without its quotes it is the parameter file path.
         ' End stops the process at once.
         If Command() = "" Then MsgBox("Error:" & Chr(10) & Chr(10) & "Debe especificar un archivo de parámetros.", MsgBoxStyle.Critical, "ZALVOZA") : End
@@ -25,20 +25,20 @@ Friend Class SplashForm
         ' The file must hold four lines in this order: folder, command line, third value, error
         ' message.
         FileOpen(1, Parametro, OpenMode.Input, OpenAccess.Default, OpenShare.Default)
-        Archivo = LineInput(1)
+        Carpeta = LineInput(1)
         Linea = LineInput(1)
         Obra = LineInput(1)
         Mensaje = LineInput(1)
         FileClose(1)
 
-        If Not isDir(Archivo) Then MsgBox("Error:" & Chr(10) & Chr(10) & "Carpeta de obras inexistente.", MsgBoxStyle.Critical, "ZALVOZA") : End
+        If Not isDir(Carpeta) Then MsgBox("Error:" & Chr(10) & Chr(10) & "Carpeta de obras inexistente.", MsgBoxStyle.Critical, "ZALVOZA") : End
         If Not isFile(Obra) Then
         End If
         If Trim(Linea) = "" Then MsgBox("Error:" & Chr(10) & Chr(10) & "Linea de ejecución inexistente.", MsgBoxStyle.Critical, "ZALVOZA") : End
         If Trim(Mensaje) = "" Then MsgBox("Error:" & Chr(10) & Chr(10) & "Mensaje de error inexistente.", MsgBoxStyle.Critical, "ZALVOZA") : End
 
         ' The labels carry these values to the timer tick.
-        Obra1.Text = Archivo
+        Obra1.Text = Carpeta
         Mensaje1.Text = Mensaje
         Exec1.Text = Linea
 

@@ -109,16 +109,16 @@ Private Declare Function FindClose Lib "kernel32" (ByVal hFindFile As Integer) A
 ''' True when the file exists.
 ''' </summary>
 Public Function isFile(ByVal strPfad As String) As Boolean
-Dim msg As New System.IO.FileInfo(strPfad)
-If msg.Exists Then isFile = True _
+Dim Archivo As New System.IO.FileInfo(strPfad)
+If Archivo.Exists Then isFile = True _
                              Else isFile = False
 End Function
 ''' <summary>
 ''' True when the folder exists, whatever its name.
 ''' </summary>
 Public Function isDir(ByVal strPfad As String) As Boolean
-Dim msg As New System.IO.DirectoryInfo(strPfad)
-If msg.Exists Then isDir = True _
+Dim Carpeta As New System.IO.DirectoryInfo(strPfad)
+If Carpeta.Exists Then isDir = True _
                              Else isDir = False
 End Function
 
