@@ -71,12 +71,12 @@ Public Class Plot32Pruebas
     <Fact>
     Public Sub PoneYSacaDeLaColaConSusCopias()
         Using d As New Dialogos()
-            Pulsa(f.add_Renamed)
-            Pulsa(f.rem_Renamed)
+            Pulsa(f.agregar)
+            Pulsa(f.quitar)
             Assert.Equal({"No hay ninguna impresión existente seleccionada.", "No hay ninguna impresión a imprimir seleccionada."}, d.Textos)
         End Using
         f.lista.SetSelected(0, True) : f.lista.SetSelected(1, True)
-        Pulsa(f.add_Renamed)
+        Pulsa(f.agregar)
         Assert.Empty(f.lista.Items)
         Assert.Equal({"1 Plano j1" & vbTab & vbTab & carpeta & "\j1.bat", "1 Plano j2" & vbTab & vbTab & carpeta & "\j2.bat"}, Elementos(f.plot))
         f.plot.SetSelected(0, True) : f.plot.SetSelected(0, False)
@@ -84,7 +84,7 @@ Public Class Plot32Pruebas
         f.copias.SelectedIndex = 2
         Assert.StartsWith("3 Plano j2", f.plot.Items(1))
         f.plot.SetSelected(0, True)
-        Pulsa(f.rem_Renamed)
+        Pulsa(f.quitar)
         Assert.Empty(f.plot.Items)
         Assert.Equal(2, f.lista.Items.Count)
     End Sub
@@ -94,12 +94,12 @@ Public Class Plot32Pruebas
         Vista("j1")
         f.lista.SelectedIndex = 0
         Using d As New Dialogos(DialogResult.No)
-            Pulsa(f.erase_Renamed)
+            Pulsa(f.eliminar)
             Assert.Equal("¿Desea eliminar la impresión" & vbLf & "Plano j1?", d.Textos.Single())
         End Using
         Assert.True(File.Exists(Path.Combine(carpeta, "j1.plt")))
         Using New Dialogos(DialogResult.Yes)
-            Pulsa(f.erase_Renamed)
+            Pulsa(f.eliminar)
         End Using
         Assert.Equal({"j2.bat", "j2.plt", "j3.bat"}, Directory.GetFiles(carpeta).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
         Assert.Equal(1, f.lista.Items.Count)
@@ -111,7 +111,7 @@ Public Class Plot32Pruebas
         File.WriteAllLines(corto, File.ReadAllLines(corto).Take(5))
         f.lista.SetSelected(1, True) : f.lista.SetSelected(1, False)
         f.lista.SetSelected(0, True) : f.lista.SetSelected(1, True)
-        Pulsa(f.add_Renamed)
+        Pulsa(f.agregar)
         f.plot.SelectedIndex = 0
         f.copias.SelectedIndex = 2
         Pulsa(f.comenzar)

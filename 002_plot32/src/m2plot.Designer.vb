@@ -20,9 +20,9 @@
     Public WithEvents cancelar As System.Windows.Forms.Button
     Public WithEvents comenzar As System.Windows.Forms.Button
     Public WithEvents copias As System.Windows.Forms.ComboBox
-    Public WithEvents erase_Renamed As System.Windows.Forms.Button
-    Public WithEvents rem_Renamed As System.Windows.Forms.Button
-    Public WithEvents add_Renamed As System.Windows.Forms.Button
+    Public WithEvents eliminar As System.Windows.Forms.Button
+    Public WithEvents quitar As System.Windows.Forms.Button
+    Public WithEvents agregar As System.Windows.Forms.Button
     Public WithEvents plot As System.Windows.Forms.ListBox
     Public WithEvents lista As System.Windows.Forms.ListBox
     Public WithEvents version As System.Windows.Forms.Label
@@ -44,9 +44,9 @@
         Me.cancelar = New System.Windows.Forms.Button
         Me.comenzar = New System.Windows.Forms.Button
         Me.copias = New System.Windows.Forms.ComboBox
-        Me.erase_Renamed = New System.Windows.Forms.Button
-        Me.rem_Renamed = New System.Windows.Forms.Button
-        Me.add_Renamed = New System.Windows.Forms.Button
+        Me.eliminar = New System.Windows.Forms.Button
+        Me.quitar = New System.Windows.Forms.Button
+        Me.agregar = New System.Windows.Forms.Button
         Me.plot = New System.Windows.Forms.ListBox
         Me.lista = New System.Windows.Forms.ListBox
         Me.version = New System.Windows.Forms.Label
@@ -131,44 +131,44 @@
         Me.copias.TabIndex = 7
         Me.copias.Text = "1"
         '
-        'erase_Renamed
+        'eliminar
         '
-        Me.erase_Renamed.BackColor = System.Drawing.SystemColors.Control
-        Me.erase_Renamed.Cursor = System.Windows.Forms.Cursors.Default
-        Me.erase_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.erase_Renamed.Location = New System.Drawing.Point(312, 192)
-        Me.erase_Renamed.Name = "erase_Renamed"
-        Me.erase_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.erase_Renamed.Size = New System.Drawing.Size(57, 25)
-        Me.erase_Renamed.TabIndex = 6
-        Me.erase_Renamed.Text = "Eliminar"
-        Me.erase_Renamed.UseVisualStyleBackColor = False
+        Me.eliminar.BackColor = System.Drawing.SystemColors.Control
+        Me.eliminar.Cursor = System.Windows.Forms.Cursors.Default
+        Me.eliminar.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.eliminar.Location = New System.Drawing.Point(312, 192)
+        Me.eliminar.Name = "eliminar"
+        Me.eliminar.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.eliminar.Size = New System.Drawing.Size(57, 25)
+        Me.eliminar.TabIndex = 6
+        Me.eliminar.Text = "Eliminar"
+        Me.eliminar.UseVisualStyleBackColor = False
         '
-        'rem_Renamed
+        'quitar
         '
-        Me.rem_Renamed.BackColor = System.Drawing.SystemColors.Control
-        Me.rem_Renamed.Cursor = System.Windows.Forms.Cursors.Default
-        Me.rem_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.rem_Renamed.Location = New System.Drawing.Point(312, 72)
-        Me.rem_Renamed.Name = "rem_Renamed"
-        Me.rem_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.rem_Renamed.Size = New System.Drawing.Size(57, 25)
-        Me.rem_Renamed.TabIndex = 5
-        Me.rem_Renamed.Text = "<<"
-        Me.rem_Renamed.UseVisualStyleBackColor = False
+        Me.quitar.BackColor = System.Drawing.SystemColors.Control
+        Me.quitar.Cursor = System.Windows.Forms.Cursors.Default
+        Me.quitar.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.quitar.Location = New System.Drawing.Point(312, 72)
+        Me.quitar.Name = "quitar"
+        Me.quitar.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.quitar.Size = New System.Drawing.Size(57, 25)
+        Me.quitar.TabIndex = 5
+        Me.quitar.Text = "<<"
+        Me.quitar.UseVisualStyleBackColor = False
         '
-        'add_Renamed
+        'agregar
         '
-        Me.add_Renamed.BackColor = System.Drawing.SystemColors.Control
-        Me.add_Renamed.Cursor = System.Windows.Forms.Cursors.Default
-        Me.add_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.add_Renamed.Location = New System.Drawing.Point(312, 32)
-        Me.add_Renamed.Name = "add_Renamed"
-        Me.add_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.add_Renamed.Size = New System.Drawing.Size(57, 25)
-        Me.add_Renamed.TabIndex = 4
-        Me.add_Renamed.Text = ">>"
-        Me.add_Renamed.UseVisualStyleBackColor = False
+        Me.agregar.BackColor = System.Drawing.SystemColors.Control
+        Me.agregar.Cursor = System.Windows.Forms.Cursors.Default
+        Me.agregar.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.agregar.Location = New System.Drawing.Point(312, 32)
+        Me.agregar.Name = "agregar"
+        Me.agregar.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.agregar.Size = New System.Drawing.Size(57, 25)
+        Me.agregar.TabIndex = 4
+        Me.agregar.Text = ">>"
+        Me.agregar.UseVisualStyleBackColor = False
         '
         'plot
         '
@@ -266,9 +266,9 @@
         Me.Controls.Add(Me.cancelar)
         Me.Controls.Add(Me.comenzar)
         Me.Controls.Add(Me.copias)
-        Me.Controls.Add(Me.erase_Renamed)
-        Me.Controls.Add(Me.rem_Renamed)
-        Me.Controls.Add(Me.add_Renamed)
+        Me.Controls.Add(Me.eliminar)
+        Me.Controls.Add(Me.quitar)
+        Me.Controls.Add(Me.agregar)
         Me.Controls.Add(Me.plot)
         Me.Controls.Add(Me.lista)
         Me.Controls.Add(Me.version)

@@ -1,7 +1,7 @@
 Friend Class m2plot
     Inherits System.Windows.Forms.Form
 
-    Private Sub add_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles add_Renamed.Click
+    Private Sub agregar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles agregar.Click
         'MueveUno Lista=>Plot
 
         On Error GoTo L0
@@ -115,7 +115,7 @@ L0:
     ''' Under On Error Resume Next, a missing .plt, .bat or .wmf does not stop the other deletes or
     ''' the list updates.
     ''' </summary>
-    Private Sub erase_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles erase_Renamed.Click
+    Private Sub eliminar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles eliminar.Click
         'Elimina archivos
 
         On Error Resume Next
@@ -194,7 +194,7 @@ L0:
         copias.Items.Add("9")
 
         Me.Text = LeeRes("107")
-        erase_Renamed.Text = LeeRes("009")
+        eliminar.Text = LeeRes("009")
         cancelar.Text = LeeRes("106")
         comenzar.Text = LeeRes("008")
 
@@ -392,7 +392,7 @@ L0:
         infolist(archi)
 
     End Sub
-    Private Sub rem_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles rem_Renamed.Click
+    Private Sub quitar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles quitar.Click
 
         On Error GoTo L0
 
