@@ -37,9 +37,9 @@ Partial Class Form1
         Me.Unidad = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Precio = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.HolaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HolaToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HolaToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AbrirToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GuardarToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GuardarComoToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.CopiarSelecciónToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AbrirToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -136,27 +136,27 @@ Partial Class Form1
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HolaToolStripMenuItem, Me.HolaToolStripMenuItem1, Me.HolaToolStripMenuItem2, Me.ToolStripSeparator4, Me.CopiarSelecciónToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AbrirToolStripMenuItem2, Me.GuardarToolStripMenuItem2, Me.GuardarComoToolStripMenuItem2, Me.ToolStripSeparator4, Me.CopiarSelecciónToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(164, 98)
         '
-        'HolaToolStripMenuItem
+        'AbrirToolStripMenuItem2
         '
-        Me.HolaToolStripMenuItem.Name = "HolaToolStripMenuItem"
-        Me.HolaToolStripMenuItem.Size = New System.Drawing.Size(163, 22)
-        Me.HolaToolStripMenuItem.Text = "Abrir"
+        Me.AbrirToolStripMenuItem2.Name = "AbrirToolStripMenuItem2"
+        Me.AbrirToolStripMenuItem2.Size = New System.Drawing.Size(163, 22)
+        Me.AbrirToolStripMenuItem2.Text = "Abrir"
         '
-        'HolaToolStripMenuItem1
+        'GuardarToolStripMenuItem2
         '
-        Me.HolaToolStripMenuItem1.Name = "HolaToolStripMenuItem1"
-        Me.HolaToolStripMenuItem1.Size = New System.Drawing.Size(163, 22)
-        Me.HolaToolStripMenuItem1.Text = "Guardar"
+        Me.GuardarToolStripMenuItem2.Name = "GuardarToolStripMenuItem2"
+        Me.GuardarToolStripMenuItem2.Size = New System.Drawing.Size(163, 22)
+        Me.GuardarToolStripMenuItem2.Text = "Guardar"
         '
-        'HolaToolStripMenuItem2
+        'GuardarComoToolStripMenuItem2
         '
-        Me.HolaToolStripMenuItem2.Name = "HolaToolStripMenuItem2"
-        Me.HolaToolStripMenuItem2.Size = New System.Drawing.Size(163, 22)
-        Me.HolaToolStripMenuItem2.Text = "Guardar Como"
+        Me.GuardarComoToolStripMenuItem2.Name = "GuardarComoToolStripMenuItem2"
+        Me.GuardarComoToolStripMenuItem2.Size = New System.Drawing.Size(163, 22)
+        Me.GuardarComoToolStripMenuItem2.Text = "Guardar Como"
         '
         'ToolStripSeparator4
         '
@@ -349,9 +349,9 @@ Partial Class Form1
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SalirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents HolaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HolaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HolaToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AbrirToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GuardarToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GuardarComoToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents CopiarSelecciónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Archivo As System.Windows.Forms.TextBox

@@ -449,7 +449,7 @@ sal:
     ''' </summary>
     Private Sub Guarda()
         auditOK.Text = "1"
-        Dim coma As String
+        Dim archi As String
         Dim a As String
         Dim i As Integer
         Dim ar As String
@@ -473,11 +473,11 @@ sal:
         Grilla.Visible = False
         Grilla.CancelEdit()
         Me.Refresh()
-        coma = Archivo.Text
-        FileOpen(1, coma, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
+        archi = Archivo.Text
+        FileOpen(1, archi, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
         PrintLine(1, ";----------------------------------------------------------------------")
         PrintLine(1, ";")
-        PrintLine(1, ";" & "   Variables utilizadas por " & coma)
+        PrintLine(1, ";" & "   Variables utilizadas por " & archi)
         PrintLine(1, ";")
         PrintLine(1, ";" & "   (C),  Ejemplo s.r.l.,  1991-2008")
         PrintLine(1, ";")
@@ -536,7 +536,7 @@ sal:
         momento.Visible = False
     End Sub
 
-    Private Sub GuardarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarToolStripMenuItem1.Click, HolaToolStripMenuItem1.Click
+    Private Sub GuardarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarToolStripMenuItem1.Click, GuardarToolStripMenuItem2.Click
         Guarda()
     End Sub
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -568,13 +568,13 @@ sal:
     Private Sub GuardarComoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarComoToolStripMenuItem.Click
         GuardarComo()
     End Sub
-    Private Sub GuardarComoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarComoToolStripMenuItem1.Click, HolaToolStripMenuItem2.Click
+    Private Sub GuardarComoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarComoToolStripMenuItem1.Click, GuardarComoToolStripMenuItem2.Click
         GuardarComo()
     End Sub
     Private Sub AbrirToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirToolStripMenuItem.Click
         ABRIR()
     End Sub
-    Private Sub AbrirToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirToolStripMenuItem1.Click, HolaToolStripMenuItem.Click
+    Private Sub AbrirToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirToolStripMenuItem1.Click, AbrirToolStripMenuItem2.Click
         ABRIR()
     End Sub
     Public Sub BorraGrilla()
@@ -671,8 +671,8 @@ sal:
         ImportarExportarToolStripMenuItem.Text = LeeRes("066") & " / " & LeeRes("067")
         ImportarExportarToolStripMenuItem1.Text = LeeRes("066") & " / " & LeeRes("067")
         CopiarSelecciónToolStripMenuItem.Text = LeeRes("204")
-        HolaToolStripMenuItem1.Text = LeeRes("008")
-        HolaToolStripMenuItem2.Text = LeeRes("203")
+        GuardarToolStripMenuItem2.Text = LeeRes("008")
+        GuardarComoToolStripMenuItem2.Text = LeeRes("203")
         SalirToolStripMenuItem.Text = LeeRes("009")
         Grilla.Columns(0).HeaderText = LeeRes("012")
         Grilla.Columns(1).HeaderText = LeeRes("013")
