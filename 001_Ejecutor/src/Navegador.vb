@@ -25,7 +25,7 @@ Module Navegador
         If (lngResult <= 32) Or (IsNothing(stBrowser.Value)) Then
             MsgBox("No se localizó el navegador de internet.", MsgBoxStyle.Exclamation, "ZALVOZA")
         Else
-            lngResult = ShellExecute(hWnd, "open", stBrowser.Value, URL, "", 1) 'SW_SHOWNORMAL
+            lngResult = ShellExecute(hWnd, "open", stBrowser.Value, URL, "", SW_SHOWNORMAL)
             If lngResult <= 32 Then
                 MsgBox("No se pudo iniciar el navegador de internet.", MsgBoxStyle.Exclamation, "ZALVOZA")
             End If

@@ -10,7 +10,7 @@ Friend Class m2plot
 
         If lista.SelectedItems.Count = 0 Then
             If lista.SelectedIndex = -1 Then
-                MsgBox(LeeRes("014"), 0, LeeRes("013"))
+                MsgBox(LeeRes("014"), MsgBoxStyle.OkOnly, LeeRes("013"))
                 Exit Sub
             End If
             archi = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lista, lista.SelectedIndex)
@@ -46,8 +46,8 @@ L0:
     Private Sub cancelar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cancelar.Click
         Dim res As Object
 
-        ' Style 4 shows Yes and No buttons; End stops the program at once.
-        res = MsgBox(LeeRes("110"), 4, LeeRes("013"))
+        ' End stops the program at once.
+        res = MsgBox(LeeRes("110"), MsgBoxStyle.YesNo, LeeRes("013"))
 
         If res = MsgBoxResult.Yes Then
             End
@@ -62,7 +62,7 @@ L0:
         Dim res As Object
 
         If plot.Items.Count = 0 Then
-            MsgBox(LeeRes("111"), 0, LeeRes("013"))
+            MsgBox(LeeRes("111"), MsgBoxStyle.OkOnly, LeeRes("013"))
             Exit Sub
         End If
 
@@ -85,7 +85,7 @@ L0:
         ' without waiting for the batch to finish.
         ChDir(My.Application.Info.DirectoryPath)
 
-        res = Shell(My.Application.Info.DirectoryPath & "\ploteo.bat", 1)
+        res = Shell(My.Application.Info.DirectoryPath & "\ploteo.bat", AppWinStyle.NormalFocus)
 
     End Sub
 
@@ -101,7 +101,7 @@ L0:
         'cambia de nro de copias
 
         If plot.SelectedIndex = -1 Then
-            MsgBox(LeeRes("015"), 0, LeeRes("013"))
+            MsgBox(LeeRes("015"), MsgBoxStyle.OkOnly, LeeRes("013"))
             Exit Sub
         End If
 
@@ -130,7 +130,7 @@ L0:
         ' description.
         If lista.SelectedItems.Count < 2 Then
             If lista.SelectedIndex = -1 Or lista.Items.Count = 0 Then
-                MsgBox(LeeRes("014"), 0, LeeRes("013"))
+                MsgBox(LeeRes("014"), MsgBoxStyle.OkOnly, LeeRes("013"))
                 Exit Sub
             End If
             descrip = comas(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lista, lista.SelectedIndex), 0, vbTab)
@@ -139,7 +139,7 @@ L0:
             ' e.g. C:\p\j1.bat becomes C:\p\j1.plt and C:\p\j1.wmf.
             archiplt = Mid(archi, 1, Len(archi) - 4) & ".plt"
             arwmf = Mid(archi, 1, Len(archi) - 4) & ".wmf"
-            res = MsgBox(LeeRes("113") & vbLf & descrip & "?", 4, LeeRes("013"))
+            res = MsgBox(LeeRes("113") & vbLf & descrip & "?", MsgBoxStyle.YesNo, LeeRes("013"))
             If res = MsgBoxResult.No Then
                 lista.Focus()
                 Exit Sub
@@ -149,7 +149,7 @@ L0:
             Kill(archi)
             Kill(arwmf)
         Else
-            res = MsgBox(LeeRes("114") & vbLf & LeeRes("115"), 4, LeeRes("013"))
+            res = MsgBox(LeeRes("114") & vbLf & LeeRes("115"), MsgBoxStyle.YesNo, LeeRes("013"))
             If res = MsgBoxResult.No Then Exit Sub
             Do While lista.SelectedItems.Count > 0
                 For i = lista.Items.Count - 1 To 0 Step -1
@@ -402,7 +402,7 @@ L0:
 
         If plot.SelectedItems.Count = 0 Then
             If plot.SelectedIndex = -1 Then
-                MsgBox(LeeRes("015"), 0, LeeRes("013"))
+                MsgBox(LeeRes("015"), MsgBoxStyle.OkOnly, LeeRes("013"))
                 Exit Sub
             End If
             ' Stripping the copy count returns the item to lista in its original form, and the

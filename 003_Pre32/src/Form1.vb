@@ -459,7 +459,7 @@ sal:
                     ' Runs the audit a second time, this time removing the rows it flags.
                     Auditoria(1)
                 Case MsgBoxResult.No
-                    Shell(Environ("windir") & "\notepad.exe " & My.Application.Info.DirectoryPath & "\error.dat", 1)
+                    Shell(Environ("windir") & "\notepad.exe " & My.Application.Info.DirectoryPath & "\error.dat", AppWinStyle.NormalFocus)
                     auditOK.Text = "0"
                     Exit Sub
             End Select

@@ -85,8 +85,8 @@ Public Class ImpExpForm
         On Error GoTo hubo_error
 
         Dim tmp As String = txt.Text
-        ' Style 4 shows Yes and No buttons; the grid is cleared only after a Yes.
-        If MsgBox(Form1.LeeRes("076") & Chr(10) & Form1.LeeRes("075"), 4, Form1.LeeRes("023")) = MsgBoxResult.No Then Exit Sub
+        ' The grid is cleared only after a Yes.
+        If MsgBox(Form1.LeeRes("076") & Chr(10) & Form1.LeeRes("075"), MsgBoxStyle.YesNo, Form1.LeeRes("023")) = MsgBoxResult.No Then Exit Sub
 
         Dim sep As String
         Dim que As String
@@ -104,7 +104,7 @@ Public Class ImpExpForm
         Text = Form1.LeeRes("123") & tmp & " ..."
 
         If Not My.Computer.FileSystem.FileExists(tmp) Then
-            MsgBox(tmp & Form1.LeeRes("124"), 0, Form1.LeeRes("217"))
+            MsgBox(tmp & Form1.LeeRes("124"), MsgBoxStyle.OkOnly, Form1.LeeRes("217"))
             Exit Sub
         End If
 
@@ -164,7 +164,7 @@ Public Class ImpExpForm
         Form1.Activate()
         Form1.Grilla.Focus()
         If nopaso = 0 Then GoTo fin
-        If MsgBox(Form1.LeeRes("042"), 4, Form1.LeeRes("023")) = MsgBoxResult.No Then GoTo fin
+        If MsgBox(Form1.LeeRes("042"), MsgBoxStyle.YesNo, Form1.LeeRes("023")) = MsgBoxResult.No Then GoTo fin
         Dim Retorno As Object = Shell(Environ("windir") & "\notepad.exe " & My.Application.Info.DirectoryPath & "\error.dat", AppWinStyle.NormalFocus)
         ' Jumps past the error handler so that no message box appears after a successful import.
         GoTo fin
