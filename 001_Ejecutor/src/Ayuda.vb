@@ -13,10 +13,6 @@ HelpText = Text1.Text
 	End Sub
 	
 	Private Sub Ayuda_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
-		Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
 		' Moving over the form clears the underline that soporte_MouseMove adds.
 		soporte.font = VB6.FontChangeUnderline(soporte.Font, False)
 	End Sub
@@ -24,16 +20,12 @@ HelpText = Text1.Text
 	Private Sub soporte_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles soporte.Click
 		' Cancel leaves the dialog open and opens nothing.
 		If MsgBox("Controle estar conectado a Internet y pulse Aceptar", MsgBoxStyle.OkCancel, "ZALVOZA") = MsgBoxResult.Ok Then
-			Call Navigator(Me.Handle.ToInt32, CStr("http://www.support-desk.example/tickets"))
+			Call Navigator(Me.Handle.ToInt32, "http://www.support-desk.example/tickets")
 			Me.Hide()
 		End If
 	End Sub
 	
 	Private Sub soporte_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles soporte.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
-		Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
 		soporte.font = VB6.FontChangeUnderline(soporte.Font, True)
 	End Sub
 	

@@ -71,8 +71,7 @@ Friend Class SplashForm
         ' ticks cannot re-enter while EJECUTA shows a dialog.
         If total = 100 Then
             Me.Timer1.Enabled = False
-            Dim Resultado
-            Resultado = EJECUTA(Obra1.Text, Exec1.Text, Mensaje1.Text)
+            EJECUTA(Obra1.Text, Exec1.Text, Mensaje1.Text)
             Me.Hide()
             End
         End If

@@ -59,7 +59,6 @@ L0:
         Dim archi As String
         Dim arbat As String
         Dim i As Object
-        Dim res As Object
 
         If plot.Items.Count = 0 Then
             MsgBox(LeeRes("111"), MsgBoxStyle.OkOnly, LeeRes("013"))
@@ -85,7 +84,7 @@ L0:
         ' without waiting for the batch to finish.
         ChDir(My.Application.Info.DirectoryPath)
 
-        res = Shell(My.Application.Info.DirectoryPath & "\ploteo.bat", AppWinStyle.NormalFocus)
+        Shell(My.Application.Info.DirectoryPath & "\ploteo.bat", AppWinStyle.NormalFocus)
 
     End Sub
 
@@ -351,11 +350,9 @@ L0:
     ''' "C:\p\j1.bat".
     ''' </summary>
     Function comas(ByRef tt As String, ByRef x As Object, ByRef XC As String) As String
-        Dim c, d As String, i As Object
+        Dim c As String, i As Object
         Dim a As Object
         Dim XX(10) As Object
-
-        d = ""
 
         a = 1
         x = x + 1
@@ -383,12 +380,10 @@ L0:
 
     End Sub
     Private Sub plot_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles plot.SelectedIndexChanged
-        Dim numeplot As Object
         Dim archi As String
 
         If plot.SelectedIndex = -1 Then Exit Sub
         archi = comas(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(plot, plot.SelectedIndex), 2, vbTab)
-        numeplot = Val(Mid(archi, 1))
         infolist(archi)
 
     End Sub

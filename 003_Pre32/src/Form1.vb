@@ -202,10 +202,8 @@ Continuar:
         Dim i As Integer
         Dim nuevo As String
         Dim a As Integer
-        Dim parr As Integer
         Dim campos(0) As String
         a = InStr(1, m, c, CompareMethod.Binary)
-        parr = 0
         Do
             nuevo = ""
             i = InStr(a + 1, m, c, CompareMethod.Binary)
@@ -218,7 +216,7 @@ Continuar:
                 ReDim Preserve campos(UBound(campos) + 1)
                 campos(UBound(campos)) = nuevo
             End If
-            parr = parr + 1 : a = i
+            a = i
         Loop While i <> 0
         ParComillas = campos
     End Function
@@ -509,7 +507,7 @@ sal:
         Info.Text = LeeRes("033")
         Info.Refresh()
         For i = 0 To Grilla.RowCount() - 2
-            ar = (Grilla.Item(2, i).Value)
+            ar = Grilla.Item(2, i).Value
             a = Chr(34) & ar & Chr(34) & " "
             Print(1, a)
             Barrapro.Value = i

@@ -165,7 +165,7 @@ Public Class ImpExpForm
         Form1.Grilla.Focus()
         If nopaso = 0 Then GoTo fin
         If MsgBox(Form1.LeeRes("042"), MsgBoxStyle.YesNo, Form1.LeeRes("023")) = MsgBoxResult.No Then GoTo fin
-        Dim Retorno As Object = Shell(Environ("windir") & "\notepad.exe " & My.Application.Info.DirectoryPath & "\error.dat", AppWinStyle.NormalFocus)
+        Shell(Environ("windir") & "\notepad.exe " & My.Application.Info.DirectoryPath & "\error.dat", AppWinStyle.NormalFocus)
         ' Jumps past the error handler so that no message box appears after a successful import.
         GoTo fin
 hubo_error:

@@ -16,15 +16,6 @@ Namespace VB6
             Return Strings.Format(expresion, estilo)
         End Function
 
-        ' A twip is 1/1440 inch; a pixel is 1/96 inch on the screen.
-        Public Function PixelsToTwipsX(ByVal x As Double) As Double
-            Return x * 1440 / 96
-        End Function
-
-        Public Function PixelsToTwipsY(ByVal y As Double) As Double
-            Return y * 1440 / 96
-        End Function
-
         Public Function FontChangeUnderline(ByVal fuente As Font, ByVal subrayado As Boolean) As Font
             If subrayado Then Return New Font(fuente, fuente.Style Or FontStyle.Underline)
             Return New Font(fuente, fuente.Style And Not FontStyle.Underline)
